@@ -6,7 +6,7 @@ Public Module RouteConfig
     Public Sub RegisterRoutes(routes As RouteCollection)
         ' With AutoRedirectMode Off, requests that include the .aspx extension are served
         ' directly, not redirected to extension-less URLs.
-        routes.EnableFriendlyUrls(New Microsoft.AspNet.FriendlyUrls.FriendlyUrlSettings With {.AutoRedirectMode = Microsoft.AspNet.FriendlyUrls.RedirectMode.Off})
+        routes.EnableFriendlyUrls(New FriendlyUrlSettings With {.AutoRedirectMode = RedirectMode.Off})
     End Sub
 End Module
 
